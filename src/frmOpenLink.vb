@@ -170,7 +170,7 @@ Public Class frmOpenLink
                 ChkAppStart.Checked = True
                 ''初期表示のためのチェックである為、フォーム項目を保存
                 Call GetSaveFormSetting(eGetSave.eSave)
-                If Me.CmdStartUp.Text = mMSG_UNSTARTUP Then
+                If Me.CmdStartUp.Text = mMSG_SETSTARTUP Then
                     Dim strMessage As String = _
                           "次回より自動起動する場合は、" & vbCrLf & _
                           "画面右上の[s]ボタンを押してください."
