@@ -160,10 +160,10 @@ Public Module modCommon
         End If
     End Sub
     '======================================================================================='
-    ' フォルダを開く
+    ' フォルダをエクスプローラーで開く
     '--------------------------------------------------------------------------------------- '
     Public Sub pOpenExplorer(ByVal strPath As String)
-        Process.Start(strPath)
+        Process.Start("explorer.exe", ControlChars.Quote & strPath & ControlChars.Quote)
     End Sub
     '======================================================================================='
     ' ドライブ "X:\" の存在
