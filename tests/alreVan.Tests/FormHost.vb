@@ -49,6 +49,19 @@ Public Class FormHost
         Return Path.Combine(SettingsFolder, name)
     End Function
 
+    ''' <summary>A new folder, or a new file with the given text, under this test's own folder.</summary>
+    Public Function NewPath(ByVal name As String, Optional ByVal text As String = Nothing) As String
+        Dim full = Path.Combine(mConfigHome, "work", name)
+        Directory.CreateDirectory(If(text Is Nothing, full, Path.GetDirectoryName(full)))
+        If text IsNot Nothing Then File.WriteAllText(full, text)
+        Return full
+    End Function
+
+    ''' <summary>An item's fields (label, name, path) without the padding.</summary>
+    Public Shared Function Fields(ByVal item As Object) As String()
+        Return item.ToString.Split(ControlChars.Tab).Select(Function(x) x.Trim).ToArray
+    End Function
+
     ''' <summary>This program's value in the Run key; Nothing when there is none.</summary>
     Public Shared Property RunValue As Object
         Get
