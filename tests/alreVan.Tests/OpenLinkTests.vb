@@ -303,6 +303,17 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
+    Public Sub AutoStart_FailedDeleteSaysSoAndKeepsTheButtonOn()
+        Using host As New FormHost(STARTED, autoStart:=True)
+            FormHost.RunValue = Nothing
+            host.Answer(DialogResult.Yes)
+            host.Click(host.Form.CmdStartUp)
+            Assert.Equal("レジストリ登録削除に失敗しました.", host.Messages.Last)
+            Assert.Equal("unStartUp", host.Form.CmdStartUp.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Settings_AppStartIsReadInAnyCaseAndOtherLinesAreSkipped()
         Using host As New FormHost("# File Make Date:2026/01/01 00:00:00" & vbLf & "APPSTART:tRUE" & vbLf & "OTHER:False")
             Assert.False(host.Form.Visible)
