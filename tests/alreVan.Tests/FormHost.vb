@@ -57,11 +57,6 @@ Public Class FormHost
         Return full
     End Function
 
-    ''' <summary>An item's fields (label, name, path) without the padding.</summary>
-    Public Shared Function Fields(ByVal item As Object) As String()
-        Return item.ToString.Split(ControlChars.Tab).Select(Function(x) x.Trim).ToArray
-    End Function
-
     ''' <summary>This program's value in the Run key; Nothing when there is none.</summary>
     Public Shared Property RunValue As Object
         Get

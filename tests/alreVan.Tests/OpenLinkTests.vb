@@ -9,8 +9,9 @@ Public Class OpenLinkTests
     ''' <summary>The separator between the fields of an item as the program writes it.</summary>
     Private Shared ReadOnly SEP As String = T & New String(" "c, 44)
 
+    ''' <summary>An item's fields (label, name, path) without the padding.</summary>
     Private Shared Function Fields(ByVal item As Object) As String()
-        Return FormHost.Fields(item)
+        Return item.ToString.Split(ControlChars.Tab).Select(Function(x) x.Trim).ToArray
     End Function
 
     <Fact>
