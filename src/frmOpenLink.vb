@@ -886,12 +886,12 @@ Public Class frmOpenLink
     '--------------------------------------------------------------------------------------- '
     Private Sub objMenu1Folder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles objMenu1Folder.Click
         If LstFolder.Items.Count <= 0 Then Exit Sub
-        ' Deletion only changes the list box; the list file is not rewritten here. The change
-        ' persists only when a later drop, rename or double-click saves this list. FormClosed
-        ' saves only the form settings.
+        ' As with a drop or a rename, the list file is rewritten at once. FormClosed saves only
+        ' the form settings.
         If LstFolder.SelectedIndex > -1 Then
             '行削除
             LstFolder.Items.Remove(LstFolder.SelectedItem.ToString)
+            GetSaveFolderList(eGetSave.eSave)
         End If
     End Sub
     '======================================================================================='
@@ -905,11 +905,11 @@ Public Class frmOpenLink
                         MsgBoxStyle.Question Or _
                         MsgBoxStyle.YesNo, _
                         "確認")
-        ' As with single deletion, the cleared list is not written here. The file keeps its
-        ' entries until a later save of this list.
+        ' As with single deletion, the cleared list is written at once.
         If iRetMsg = vbYes Then
             '全行削除
             Me.LstFolder.Items.Clear()
+            GetSaveFolderList(eGetSave.eSave)
         End If
     End Sub
     '======================================================================================='
@@ -920,6 +920,7 @@ Public Class frmOpenLink
         If LstFile.SelectedIndex > -1 Then
             '行削除
             LstFile.Items.Remove(LstFile.SelectedItem.ToString)
+            GetSaveFileList(eGetSave.eSave)
         End If
     End Sub
     '======================================================================================='
@@ -936,6 +937,7 @@ Public Class frmOpenLink
         If iRetMsg = vbYes Then
             '全行削除
             Me.LstFile.Items.Clear()
+            GetSaveFileList(eGetSave.eSave)
         End If
     End Sub
     '======================================================================================='

@@ -170,16 +170,17 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job11_DeleteSelectedEntryAndClearListAfterYesOnBothLists()
+    Public Sub Job11_DeleteSelectedEntryAndClearListAfterYesOnBothListsAndSavesThem()
         Using host As New FormHost(folders:="A" & T & "/a" & vbLf & "B" & T & "/b",
                                    files:="a" & T & "/a.txt" & vbLf & "b" & T & "/b.txt")
             Dim f = host.Form
-            For Each pair In {Tuple.Create(f.LstFolder, f.objMenu1Folder, f.objMenuAllFolder),
-                              Tuple.Create(f.LstFile, f.objMenu1File, f.objMenuAllFile)}
+            For Each pair In {Tuple.Create(f.LstFolder, f.objMenu1Folder, f.objMenuAllFolder, "alreVanFolder.lst"),
+                              Tuple.Create(f.LstFile, f.objMenu1File, f.objMenuAllFile, "alreVanFile.lst")}
                 Dim list = pair.Item1
                 list.SelectedIndex = 0
                 pair.Item2.PerformClick()
                 Assert.Equal("B", Fields(Assert.Single(list.Items))(0).ToUpper)
+                Assert.Equal({list.Items(0).ToString}, File.ReadAllLines(host.ListFile(pair.Item4)))
                 host.Answer(DialogResult.No)
                 pair.Item3.PerformClick()
                 host.Pump()
@@ -188,6 +189,7 @@ Public Class OpenLinkTests
                 pair.Item3.PerformClick()
                 host.Pump()
                 Assert.Empty(list.Items)
+                Assert.Empty(File.ReadAllLines(host.ListFile(pair.Item4)))
             Next
         End Using
     End Sub
