@@ -788,7 +788,8 @@ Public Class frmOpenLink
         ' Any drawing error is swallowed, so one bad item cannot stop the rest of the list from
         ' painting.
         Try
-            Dim objBrush As System.Drawing.Brush = New SolidBrush(LstFolder.ForeColor)
+            Dim objForeBrush As New SolidBrush(LstFolder.ForeColor)
+            Dim objBrush As System.Drawing.Brush = objForeBrush
 
             strLBName = CStr(LstFolder.Items(e.Index))
 
@@ -818,6 +819,7 @@ Public Class frmOpenLink
 
             'フォーカスを描画
             e.DrawFocusRectangle()
+            objForeBrush.Dispose()
 
 
         Catch ex As Exception
@@ -848,7 +850,8 @@ Public Class frmOpenLink
         End If
 
         Try
-            Dim objBrush As System.Drawing.Brush = New SolidBrush(LstFile.ForeColor)
+            Dim objForeBrush As New SolidBrush(LstFile.ForeColor)
+            Dim objBrush As System.Drawing.Brush = objForeBrush
 
             strLBName = CStr(LstFile.Items(e.Index))
 
@@ -875,6 +878,7 @@ Public Class frmOpenLink
 
             'フォーカスを描画
             e.DrawFocusRectangle()
+            objForeBrush.Dispose()
 
 
         Catch ex As Exception
