@@ -646,9 +646,7 @@ Public Class frmOpenLink
                 PutMessage2Open(True)
 
                 '' 2列目のファイルパス+ファイル名を起動する. 2010.04.27
-                Dim objProgress As System.Diagnostics.Process
-
-                objProgress = System.Diagnostics.Process.Start(strWork(intCnt).Trim)
+                System.Diagnostics.Process.Start(strWork(intCnt).Trim)
 
                 '' ボタンテキスト削除(バックカラー無し)
                 PutMessage2Open(False)
