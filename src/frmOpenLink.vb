@@ -249,7 +249,7 @@ Public Class frmOpenLink
     Private Sub cmdUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
         Const FUNC_NAME As String = "cmdUpdate_Click"    ' このサブルーチン名
         Dim strMessage As String = ""
-        Dim strTargetListBoxName As System.Windows.Forms.ListBox
+        Dim objTargetListBox As System.Windows.Forms.ListBox
         Dim strWriteName As String
         Dim bolRead As Boolean
 
@@ -258,7 +258,7 @@ Public Class frmOpenLink
             ''ラベルマスを入力してください.
 
         Else
-            strTargetListBoxName = Nothing
+            objTargetListBox = Nothing
 
             ''書き込む文字列を作る.
             strWriteName = txtChange.Text.Trim & _
@@ -274,11 +274,11 @@ Public Class frmOpenLink
             ' the target stays Nothing, and the Remove below throws into the Catch.
             Select Case Me.lblMode.Text.Trim
                 Case mMSG_MODE_FILE
-                    strTargetListBoxName = Me.LstFile
+                    objTargetListBox = Me.LstFile
                     bolRead = True
 
                 Case mMSG_MODE_FOLDER
-                    strTargetListBoxName = Me.LstFolder
+                    objTargetListBox = Me.LstFolder
                     bolRead = False
 
             End Select
@@ -295,10 +295,10 @@ Public Class frmOpenLink
 
             Try
                 ''リストボックス書き込み
-                strTargetListBoxName.Items.Remove(mstrSelectName)
+                objTargetListBox.Items.Remove(mstrSelectName)
                 ' Both lists are Sorted, so the renamed item moves to its sorted position rather
                 ' than staying in place.
-                strTargetListBoxName.Items.Add(strWriteName)
+                objTargetListBox.Items.Add(strWriteName)
 
                 ''閉じる
                 Me.panName.Visible = False
@@ -467,7 +467,7 @@ Public Class frmOpenLink
         Dim objAttr As FileAttributes = File.GetAttributes("C:\")
         Dim strError As String = "フォルダ以外は追加できません."
         Dim intSetCount As Integer = 0
-        Dim strFileNameFullPath As String = ""
+        Dim strFileName As String = ""
         Dim strSetFileName As String = ""
         Dim bolFind As Boolean = False
 
@@ -524,14 +524,14 @@ Public Class frmOpenLink
                     strError = "既にフォルダがあります."
                 Else
                     ''書き込みアイテム名
-                    strFileNameFullPath = pGetFilePathName2FileName(strFiles(intI))
+                    strFileName = pGetFilePathName2FileName(strFiles(intI))
 
                     ' The label and the middle field both start as the value
                     ' pGetFilePathName2FileName gives for the dropped path, and the full dropped
                     ' path is the last field. The rename panel later changes only the label.
-                    strSetFileName = strFileNameFullPath & _
+                    strSetFileName = strFileName & _
                                     mSPACE_TAB & _
-                                    strFileNameFullPath & _
+                                    strFileName & _
                                     mSPACE_TAB & _
                                     strFiles(intI)
                     ''フォルダリスト書き込み
@@ -685,7 +685,7 @@ Public Class frmOpenLink
         Dim objAttr As FileAttributes = File.GetAttributes("C:\")
         Dim strError As String = "ファイル以外は追加できません."
         Dim intSetCount As Integer = 0
-        Dim strFileNameFullPath As String = ""
+        Dim strFileName As String = ""
         Dim strSetFileName As String = ""
         Dim bolFind As Boolean = False
 
@@ -740,11 +740,11 @@ Public Class frmOpenLink
 
                 Else
                     ''書き込みアイテム名
-                    strFileNameFullPath = pGetFilePathName2FileName(strFiles(intI))
+                    strFileName = pGetFilePathName2FileName(strFiles(intI))
 
-                    strSetFileName = strFileNameFullPath & _
+                    strSetFileName = strFileName & _
                                     mSPACE_TAB & _
-                                    strFileNameFullPath & _
+                                    strFileName & _
                                     mSPACE_TAB & _
                                     strFiles(intI)
                     ''ファイルリスト書き込み
@@ -1363,7 +1363,7 @@ Public Class frmOpenLink
         ''読み込み
         Dim strReadLine As String
         ''配列数
-        Dim strPermision() As String = Nothing
+        Dim strWork() As String = Nothing
         ''個数
         Dim intKOKONO As Integer = 0
         Dim strMessage As String = ""
@@ -1395,18 +1395,18 @@ Public Class frmOpenLink
                         ''"\n"でないならばリストに登録する
                         If strReadLine <> "" Then
                             '' タブで区切り分割する
-                            strPermision = strReadLine.Split(vbTab)
+                            strWork = strReadLine.Split(vbTab)
 
-                            If strPermision.Length <> 3 Then
+                            If strWork.Length <> 3 Then
                                 ' A line without exactly three tab fields is rebuilt into the
                                 ' three-field form, with field 0 as both label and name and field
                                 ' 1 as the path. For example, "Docs<TAB>C:\Docs" becomes "Docs",
                                 ' mSPACE_TAB, "Docs", mSPACE_TAB, "C:\Docs". A line with no tab at
                                 ' all has no field 1, so it throws, and the Catch below stops the
                                 ' read; the lines after it are not loaded.
-                                strReadLine = strPermision(0) & mSPACE_TAB & _
-                                              strPermision(0) & mSPACE_TAB & _
-                                              strPermision(1)
+                                strReadLine = strWork(0) & mSPACE_TAB & _
+                                              strWork(0) & mSPACE_TAB & _
+                                              strWork(1)
                             End If
 
                             '' フォルダリストボックスへの書き込み
@@ -1489,7 +1489,7 @@ Public Class frmOpenLink
         ''読み込み
         Dim strReadLine As String
         ''配列数
-        Dim strPermision() As String = Nothing
+        Dim strWork() As String = Nothing
         ''個数
         Dim intKOKONO As Integer = 0
         Dim strMessage As String = ""
@@ -1519,14 +1519,14 @@ Public Class frmOpenLink
                         ''"\n"でないならばリストに登録する
                         If strReadLine <> "" Then
                             '' タブで区切り分割する
-                            strPermision = strReadLine.Split(vbTab)
+                            strWork = strReadLine.Split(vbTab)
 
                             ' Same normalisation as the folder list: a two-field line becomes
                             ' label = name = field 0, with field 1 as the path.
-                            If strPermision.Length <> 3 Then
-                                strReadLine = strPermision(0) & mSPACE_TAB & _
-                                              strPermision(0) & mSPACE_TAB & _
-                                              strPermision(1)
+                            If strWork.Length <> 3 Then
+                                strReadLine = strWork(0) & mSPACE_TAB & _
+                                              strWork(0) & mSPACE_TAB & _
+                                              strWork(1)
                             End If
 
                             '' ファイルリストボックスへの書き込み
