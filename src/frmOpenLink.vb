@@ -371,7 +371,7 @@ Public Class frmOpenLink
                 If strWork(0).Trim.ToUpper = strWork(1).Trim.ToUpper Then
                     ' The last character is tested for "\". A path ending in "\" is treated as a
                     ' drive root and keeps the whole path as its tooltip.
-                    If Mid(strPath, CInt(pLenByte(strPath)), 1) = "\" Then
+                    If Mid(strPath, pLenByte(strPath), 1) = "\" Then
                         '最後が\で終わっている時はドライブ
                     Else
                         strName = pGetFilePathName2FileName(strPath)
