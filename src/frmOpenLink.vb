@@ -464,7 +464,7 @@ Public Class frmOpenLink
         Dim strFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
         Dim intI As Integer = 0
         Dim intJ As Integer = 0
-        Dim objAttr As FileAttributes = File.GetAttributes("C:\")
+        Dim objAttr As FileAttributes
         Dim strError As String = "フォルダ以外は追加できません."
         Dim intSetCount As Integer = 0
         Dim strFileName As String = ""
@@ -682,7 +682,7 @@ Public Class frmOpenLink
         Dim strFiles() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
         Dim intI As Integer = 0
         Dim intJ As Integer = 0
-        Dim objAttr As FileAttributes = File.GetAttributes("C:\")
+        Dim objAttr As FileAttributes
         Dim strError As String = "ファイル以外は追加できません."
         Dim intSetCount As Integer = 0
         Dim strFileName As String = ""

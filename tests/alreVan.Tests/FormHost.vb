@@ -23,7 +23,6 @@ Public Class FormHost
     Public Sub New(Optional ByVal settings As String = Nothing, Optional ByVal folders As String = Nothing,
                    Optional ByVal files As String = Nothing, Optional ByVal autoStart As Boolean = False,
                    Optional ByVal answers() As DialogResult = Nothing)
-        Directory.CreateDirectory("C:")
         mConfigHome = Path.Combine(Path.GetTempPath(), "alreVanTest" & Guid.NewGuid.ToString("N"))
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", mConfigHome)
         SettingsFolder = pGetPath2GalratecAppSettingExeRoute()
