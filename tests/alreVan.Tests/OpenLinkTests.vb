@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>One test for each job in the program's job list, then the rules they rest on.</summary>
+''' <summary>One test for each thing the program does, then the rules those rest on.</summary>
 Public Class OpenLinkTests
 
     ''' <summary>The settings of a program that has started once: it starts hidden.</summary>
@@ -15,7 +15,7 @@ Public Class OpenLinkTests
     End Function
 
     <Fact>
-    Public Sub Job01_FirstStartShowsWindowAtCornerAndSavesAppStart()
+    Public Sub FirstStartShowsWindowAtCornerAndSavesAppStart()
         Using host As New FormHost()
             Dim f = host.Form
             Dim area = Screen.GetWorkingArea(f)
@@ -31,7 +31,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job02_LaterStartStaysHiddenAndReadsBothLists()
+    Public Sub LaterStartStaysHiddenAndReadsBothLists()
         Using host As New FormHost(STARTED, folders:="Work" & T & "/w/Work",
                                    files:="Memo" & SEP & "memo.txt" & SEP & "/w/memo.txt")
             Assert.False(host.Form.Visible)
@@ -42,7 +42,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job04_TrayIconClickShowsWindowAtCornerOnTopAndSecondClickHides()
+    Public Sub TrayIconClickShowsWindowAtCornerOnTopAndSecondClickHides()
         Using host As New FormHost(STARTED, folders:="Work" & T & "/w/Work")
             Dim f = host.Form
             f.LstFolder.SelectedIndex = 0
@@ -62,7 +62,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job05_DropOnFolderListAddsNewFoldersAndSavesThem()
+    Public Sub DropOnFolderListAddsNewFoldersAndSavesThem()
         Using host As New FormHost(STARTED)
             Dim alpha = host.NewPath("Alpha"), beta = host.NewPath("beta"), memo = host.NewPath("memo.txt", "x")
             host.Drop(host.Form.LstFolder, beta, memo, alpha)
@@ -76,7 +76,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job06_DropOnFileListAddsNewFilesAndSavesThem()
+    Public Sub DropOnFileListAddsNewFilesAndSavesThem()
         Using host As New FormHost(STARTED)
             Dim memo = host.NewPath("memo.txt", "x"), folder = host.NewPath("Alpha")
             host.Drop(host.Form.LstFile, folder, memo)
@@ -88,7 +88,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job07_SelectingAnEntryShowsItsFolderAndNamesIt()
+    Public Sub SelectingAnEntryShowsItsFolderAndNamesIt()
         Using host As New FormHost(STARTED, files:="Memo" & SEP & "memo.txt" & SEP & "/w/docs/memo.txt")
             Dim f = host.Form
             f.LstFile.SelectedIndex = 0
@@ -99,7 +99,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job08_DoubleClickOpensEntrySavesBothListsAndHides()
+    Public Sub DoubleClickOpensEntrySavesBothListsAndHides()
         Using host As New FormHost()
             Dim script = host.NewPath("run.sh", "#!/bin/sh" & vbLf & "touch ""$0.ran""" & vbLf)
             Process.Start("chmod", "+x " & script).WaitForExit()
@@ -119,7 +119,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job08_OpenThatFailsLeavesTheErrorInThePathBox()
+    Public Sub OpenThatFailsLeavesTheErrorInThePathBox()
         Using host As New FormHost(folders:="Gone" & T & "/nonexistent/gone")
             host.Form.LstFolder.SelectedIndex = 0
             host.Raise(host.Form.LstFolder, "OnDoubleClick")
@@ -131,7 +131,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job09_OpenFolderMenuOpensTheFileFolderAndHides()
+    Public Sub OpenFolderMenuOpensTheFileFolderAndHides()
         Using host As New FormHost(files:="Memo" & T & "/w/docs/memo.txt")
             host.Form.LstFile.SelectedIndex = 0
             host.Form.objMenu1OpenFolder.PerformClick()
@@ -141,7 +141,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job10_RenamePanelReplacesTheLabelAndSavesTheList()
+    Public Sub RenamePanelReplacesTheLabelAndSavesTheList()
         Using host As New FormHost(folders:="Work" & T & "/w/Work" & vbLf & "Zeta" & T & "/w/Zeta")
             Dim f = host.Form
             f.LstFolder.SelectedIndex = 0
@@ -170,7 +170,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job11_DeleteSelectedEntryAndClearListAfterYesOnBothListsAndSavesThem()
+    Public Sub DeleteSelectedEntryAndClearListAfterYesOnBothListsAndSavesThem()
         Using host As New FormHost(folders:="A" & T & "/a" & vbLf & "B" & T & "/b",
                                    files:="a" & T & "/a.txt" & vbLf & "b" & T & "/b.txt")
             Dim f = host.Form
@@ -195,7 +195,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job12_NoDriveLetterHereSoNoDriveButtonAndAHiddenOneDoesNothing()
+    Public Sub NoDriveLetterHereSoNoDriveButtonAndAHiddenOneDoesNothing()
         Using host As New FormHost()
             Dim f = host.Form
             Assert.False(f.lbl1.Visible Or f.lbl2.Visible Or f.lbl3.Visible)
@@ -205,7 +205,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job13_AutoStartButtonWritesAndRemovesTheRunKeyValue()
+    Public Sub AutoStartButtonWritesAndRemovesTheRunKeyValue()
         Using host As New FormHost(STARTED)
             Dim f = host.Form
             Assert.Equal("setStartUp", f.CmdStartUp.Text)
@@ -227,7 +227,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job14_HideButtonHidesTheWindowAndKeepsTheTrayIcon()
+    Public Sub HideButtonHidesTheWindowAndKeepsTheTrayIcon()
         Using host As New FormHost()
             host.Click(host.Form.CmdHide)
             Assert.False(host.Form.Visible)
@@ -237,7 +237,7 @@ Public Class OpenLinkTests
     End Sub
 
     <Fact>
-    Public Sub Job15_QuitAfterYesClosesAndWritesSettingsAfterNoNothingChanges()
+    Public Sub QuitAfterYesClosesAndWritesSettingsAfterNoNothingChanges()
         Using host As New FormHost()
             Dim f = host.Form
             Dim iconGone = False
@@ -255,7 +255,7 @@ Public Class OpenLinkTests
         End Using
     End Sub
 
-    '--- the rules the jobs rest on ---
+    '--- the rules the tests above rest on ---
 
     <Fact>
     Public Sub ListRead_LineWithNoTabStopsTheReadWithAMessage()
